@@ -47,7 +47,7 @@ Friend Class frmController
     Private Function ActiveControlIsInputField() As Boolean
         Dim ControlType As Object
         ControlType = Me.ActiveControl
-        Return (TypeOf ControlType Is TextBox) OrElse (TypeOf ControlType Is MD.Options.TimeSelect)
+        Return (TypeOf ControlType Is TextBox) OrElse (TypeOf ControlType Is GALRARIX.Options.TimeSelect)
     End Function
 
     Private Sub frmController_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp

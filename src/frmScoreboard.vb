@@ -332,7 +332,7 @@ ErrHandler:
     ''' <summary>
     ''' The keys listed here cannot be assigned as the Buzzer or ClearAll key.
     ''' </summary>
-    Private Sub DisallowedKeys(ByVal SBOptionStore As Options.OptionStore)
+    Private Sub DisallowedKeys(ByVal SBOptionStore As GALRARIX.Options.OptionStore)
         SBOptionStore.KeyDisallow(Keys.Escape)
         SBOptionStore.KeyDisallow(Keys.F1)
         SBOptionStore.KeyDisallow(Keys.F2)

@@ -1,0 +1,67 @@
+' Working replacement for PowerPacks' PrintForm component, which is not to be had here. It draws
+' the form to a bitmap and prints that page through System.Drawing.Printing.PrintDocument.
+
+Imports System.ComponentModel
+Imports System.Drawing.Printing
+
+Namespace Microsoft.VisualBasic.PowerPacks.Printing
+
+    Public Class PrintForm
+        Inherits Component
+
+        Public Enum PrintOption
+            ClientAreaOnly
+        End Enum
+
+        Public Property DocumentName As String = "document"
+        Public Property Form As Form
+        Public Property PrintAction As PrintAction = PrintAction.PrintToPrinter
+        Public Property PrinterSettings As PrinterSettings
+        Public Property PrintFileName As String
+
+        Public Sub New(ByVal Container As IContainer)
+            Container.Add(Me)
+        End Sub
+
+        ''' <summary>
+        ''' Prints the client area of TheForm as one page, scaled to fit the page's margins.
+        ''' </summary>
+        Public Sub Print(ByVal TheForm As Form, ByVal PrintFormOption As PrintOption)
+            Dim Page As New Bitmap(TheForm.ClientSize.Width, TheForm.ClientSize.Height)
+            Dim Document As New PrintDocument
+
+            TheForm.DrawToBitmap(Page, New Rectangle(Point.Empty, Page.Size))
+
+            Document.DocumentName = DocumentName
+            If PrinterSettings IsNot Nothing Then
+                Document.PrinterSettings = PrinterSettings
+                Document.DefaultPageSettings = PrinterSettings.DefaultPageSettings
+            End If
+            If PrintAction = PrintAction.PrintToFile Then
+                Document.PrinterSettings.PrintToFile = True
+                Document.PrinterSettings.PrintFileName = PrintFileName
+            End If
+            AddHandler Document.PrintPage, _
+                Sub(sender As Object, e As PrintPageEventArgs)
+                    Dim Area As Rectangle = e.MarginBounds
+                    Dim Scale As Double = Math.Min(1, Math.Min(Area.Width / Page.Width, Area.Height / Page.Height))
+
+                    e.Graphics.DrawImage(Page, Area.Left, Area.Top, CInt(Page.Width * Scale), CInt(Page.Height * Scale))
+                    e.HasMorePages = False
+                End Sub
+
+            If PrintAction = PrintAction.PrintToPreview Then
+                Using Preview As New PrintPreviewDialog
+                    Preview.Document = Document
+                    Preview.ShowDialog(TheForm)
+                End Using
+            Else
+                Document.Print()
+            End If
+            Document.Dispose()
+            Page.Dispose()
+        End Sub
+
+    End Class
+
+End Namespace

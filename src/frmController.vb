@@ -510,7 +510,7 @@ Friend Class frmController
         If ShouldSkipTextChange() Then Exit Sub
         Dim TextBoxObject As TextBox = sender
         Dim Text As String = TextBoxObject.Text
-        Dim Info As TableLayoutPanelCellPosition = tlpSites.GetPositionFromControl(TextBoxObject)
+        Dim Info As TableLayoutPanelCellPosition = tlpSites.GetCellPosition(TextBoxObject)
         Dim Location As Location = SBLocations(Info.Row)
         With Location
             ' Column 2 is days and column 3 is near misses, as laid out in LocationRowControlsAdd.

@@ -20,11 +20,16 @@ Namespace GALRARIX.Options
             m_Options(OptionKey(Kind, Name)) = New StoredOption(Kind, Name, DefaultValue, Description)
         End Sub
 
+        ''' <summary>
+        ''' An option that was never added is added here with no default, so that it can be set
+        ''' before the store is filled (frmOptions's controls set a value while they are made).
+        ''' </summary>
         Friend Function Find(ByVal Kind As OptionKind, ByVal Name As String) As StoredOption
             Dim Found As StoredOption = Nothing
 
-            If (Name Is Nothing OrElse Not m_Options.TryGetValue(OptionKey(Kind, Name), Found)) Then
-                Throw New ArgumentException("No " & Kind.ToString().ToLower() & " option named """ & Name & """ has been added.", "Name")
+            If (Not m_Options.TryGetValue(OptionKey(Kind, Name), Found)) Then
+                Found = New StoredOption(Kind, Name, Nothing, "")
+                m_Options(OptionKey(Kind, Name)) = Found
             End If
             Return (Found)
         End Function

@@ -1,5 +1,5 @@
-' Working replacement for PowerPacks' PrintForm component, which is not to be had here. It draws
-' the form to a bitmap and prints that page through System.Drawing.Printing.PrintDocument.
+' Working replacement for PowerPacks' PrintForm component, which is not to be had here. It takes
+' the form's client area as a bitmap and prints that page through System.Drawing.Printing.PrintDocument.
 
 Imports System.ComponentModel
 Imports System.Drawing.Printing
@@ -30,7 +30,13 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
             Dim Page As New Bitmap(TheForm.ClientSize.Width, TheForm.ClientSize.Height)
             Dim Document As New PrintDocument
 
-            TheForm.DrawToBitmap(Page, New Rectangle(Point.Empty, Page.Size))
+            ' The client area is taken from the screen once the windows closed over it (the print
+            ' dialog) are gone and the form has repainted itself with all its controls.
+            Application.DoEvents()
+            TheForm.Refresh()
+            Using Capture As Graphics = Graphics.FromImage(Page)
+                Capture.CopyFromScreen(TheForm.PointToScreen(Point.Empty), Point.Empty, Page.Size)
+            End Using
 
             Document.DocumentName = DocumentName
             If PrinterSettings IsNot Nothing Then

@@ -10,7 +10,7 @@ Friend Class frmController
     Private m_lLocationsInTable As Long = 0
     Private m_ShowingNoLocations As Boolean = False
 
-    Private Sub frmController_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmController_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed, Me.Disposed
         ' Nothing if Load never ran.
         If m_oWindowState IsNot Nothing Then
             m_oWindowState.Save()

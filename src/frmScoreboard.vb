@@ -24,10 +24,11 @@ Friend Class frmScoreboard
     Private m_Loaded As Boolean = False
 
     ''' <summary>
-    ''' Runs after FormClosing was confirmed. It saves the window state, if one was created, and
-    ''' then the locations.
+    ''' Runs after FormClosing was confirmed, and when the form is disposed, since Mono's
+    ''' Application.Exit disposes the other forms without FormClosed. It saves the window state, if
+    ''' one was created, and then the locations.
     ''' </summary>
-    Private Sub frmScoreboard_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmScoreboard_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed, Me.Disposed
         If Not (m_oWindowState Is Nothing) Then
             m_oWindowState.Save()
         End If

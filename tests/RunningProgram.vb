@@ -1,0 +1,97 @@
+Imports System.Threading
+Imports Safety_Scoreboard_For_Multiple_Locations
+Imports Safety_Scoreboard_For_Multiple_Locations.My
+
+''' <summary>
+''' Starts the program once, as its own start does (My.Application.Run, with "bypass" so that the
+''' splash closes itself), on a thread of its own, and runs each test's steps on that thread, where
+''' the default form instances live.
+''' </summary>
+Friend Module RunningProgram
+
+    Private m_Thread As Thread
+    Private m_Ready As New ManualResetEvent(False)
+    Private m_MainForm As Form
+    Private m_AnswerModal As Action(Of Form)
+
+    Friend Sub OnUi(ByVal Steps As Action)
+        Dim Failure As Exception = Nothing
+
+        SyncLock m_Ready
+            If m_Thread Is Nothing Then
+                m_Thread = New Thread(AddressOf RunProgram)
+                m_Thread.IsBackground = True
+                m_Thread.SetApartmentState(ApartmentState.STA)
+                m_Thread.Start()
+                If Not m_Ready.WaitOne(120000) Then Throw New TimeoutException("The program did not start.")
+            End If
+        End SyncLock
+        m_MainForm.Invoke(Sub()
+                              Try
+                                  Steps()
+                              Catch ex As Exception
+                                  Failure = ex
+                              End Try
+                          End Sub)
+        If Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
+    End Sub
+
+    Private Sub RunProgram()
+        AddHandler Windows.Forms.Application.Idle, AddressOf WatchStart
+        MyProject.Application.Run(New String() {"bypass"})
+    End Sub
+
+    ''' <summary>
+    ''' The start is over once the splash has closed and the scoreboard has started its
+    ''' registration timer.
+    ''' </summary>
+    Private Sub WatchStart(ByVal sender As Object, ByVal e As EventArgs)
+        If Not MyProject.Forms.frmScoreboard.tmrReg.Enabled Then Exit Sub
+        RemoveHandler Windows.Forms.Application.Idle, AddressOf WatchStart
+        m_MainForm = MyProject.Forms.frmScoreboard
+        m_Ready.Set()
+    End Sub
+
+    ''' <summary>
+    ''' Runs Answer on the next modal form that opens (a message box or a dialog), while the steps
+    ''' that open it wait.
+    ''' </summary>
+    Friend Sub OnNextModal(ByVal Answer As Action(Of Form))
+        Dim Poll As New Windows.Forms.Timer With {.Interval = 50}
+
+        AddHandler Poll.Tick, Sub()
+                                  For Each Open As Form In Windows.Forms.Application.OpenForms
+                                      If Open.Modal AndAlso Open.Visible Then
+                                          Poll.Dispose()
+                                          Answer(Open)
+                                          Exit For
+                                      End If
+                                  Next
+                              End Sub
+        Poll.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next message box with Yes.
+    ''' </summary>
+    Friend Sub AnswerYes()
+        OnNextModal(Sub(Box) Box.DialogResult = DialogResult.Yes)
+    End Sub
+
+    Friend ReadOnly Property Scoreboard As frmScoreboard
+        Get
+            Return MyProject.Forms.frmScoreboard
+        End Get
+    End Property
+
+    Friend ReadOnly Property Controller As frmController
+        Get
+            Return MyProject.Forms.frmController
+        End Get
+    End Property
+
+    Friend Function Key(ByVal Code As Keys) As KeyEventArgs
+        Return New KeyEventArgs(Code)
+    End Function
+
+End Module

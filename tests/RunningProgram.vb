@@ -18,7 +18,9 @@ Friend Module RunningProgram
         Dim Failure As Exception = Nothing
 
         SyncLock m_Ready
+            If m_Thread IsNot Nothing AndAlso Not m_Thread.IsAlive Then m_Thread = Nothing
             If m_Thread Is Nothing Then
+                m_Ready.Reset()
                 m_Thread = New Thread(AddressOf RunProgram)
                 m_Thread.IsBackground = True
                 m_Thread.SetApartmentState(ApartmentState.STA)
@@ -90,8 +92,62 @@ Friend Module RunningProgram
         End Get
     End Property
 
+    ''' <summary>
+    ''' Waits for the program, asked to exit, to end its run.
+    ''' </summary>
+    Friend Function Ended() As Boolean
+        Return m_Thread.Join(30000)
+    End Function
+
     Friend Function Key(ByVal Code As Keys) As KeyEventArgs
         Return New KeyEventArgs(Code)
     End Function
+
+    ''' <summary>
+    ''' A private member of the program's code, read or called as the form itself does.
+    ''' </summary>
+    Friend Function Member(ByVal Target As Object, ByVal Name As String) As Object
+        Return Target.GetType().GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Target)
+    End Function
+
+    Friend Sub SetMember(ByVal Target As Object, ByVal Name As String, ByVal Value As Object)
+        Target.GetType().GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Target, Value)
+    End Sub
+
+    Friend Sub CallMember(ByVal Target As Object, ByVal Name As String, ByVal ParamArray Arguments() As Object)
+        Target.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, Arguments)
+    End Sub
+
+    ''' <summary>
+    ''' A key pressed in a control, as the control receives it.
+    ''' </summary>
+    Friend Sub PressKey(ByVal Target As Control, ByVal Code As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, New Object() {New KeyEventArgs(Code)})
+    End Sub
+
+    ''' <summary>
+    ''' Sets the list of locations and shows it on both windows.
+    ''' </summary>
+    Friend Sub ShowLocations(ByVal ParamArray Names() As String)
+        SBLocations = New LocationList
+        For Each Name As String In Names
+            SBLocations.Add(New Location With {.Name = Name, .Days = "", .NearMisses = ""})
+        Next
+        Scoreboard.UpdateLocationList()
+        Controller.UpdateLocationList()
+    End Sub
+
+    Friend Function Cell(ByVal Table As TableLayoutPanel, ByVal Column As Integer, ByVal Row As Integer) As String
+        Return Table.GetControlFromPosition(Column, Row).Text
+    End Function
+
+    ''' <summary>
+    ''' Opens the Options dialog with F2 and runs Change in it before it closes; Change ends with
+    ''' the OK or Cancel button.
+    ''' </summary>
+    Friend Sub InOptions(ByVal Change As Action(Of frmOptions))
+        OnNextModal(Sub(Dialog) Change(CType(Dialog, frmOptions)))
+        Scoreboard.frmScoreboard_KeyDown(Scoreboard, Key(Keys.F2))
+    End Sub
 
 End Module

@@ -128,7 +128,7 @@ Public Class JobTests
                  ShowLocations("North Yard", "South Plant")
                  Controller.tlpSites.GetControlFromPosition(2, 1).Text = "9"
                  Controller.tlpSites.GetControlFromPosition(3, 2).Text = "1"
-                 AnswerYes()
+                 Answer(DialogResult.Yes)
                  Scoreboard.frmScoreboard_KeyDown(Scoreboard, Key(Keys.C))
                  Assert.Equal("", SBLocations(1).Days)
                  Assert.Equal("", SBLocations(2).NearMisses)
@@ -184,7 +184,7 @@ Public Class JobTests
                  ShowLocations("West Gate")
                  Controller.tlpSites.GetControlFromPosition(2, 1).Text = "30"
                  Scoreboard.Location = Place
-                 AnswerYes()
+                 Answer(DialogResult.Yes)
                  Controller.btnExit.PerformClick()
              End Sub)
         Assert.True(Ended())

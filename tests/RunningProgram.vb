@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports System.Threading
 Imports Safety_Scoreboard_For_Multiple_Locations
 Imports Safety_Scoreboard_For_Multiple_Locations.My
@@ -12,7 +13,7 @@ Friend Module RunningProgram
     Private m_Thread As Thread
     Private m_Ready As New ManualResetEvent(False)
     Private m_MainForm As Form
-    Private m_AnswerModal As Action(Of Form)
+    Private m_UiFailure As Exception
 
     Friend Sub OnUi(ByVal Steps As Action)
         Dim Failure As Exception = Nothing
@@ -35,11 +36,14 @@ Friend Module RunningProgram
                                   Failure = ex
                               End Try
                           End Sub)
+        If Failure Is Nothing Then Failure = Threading.Interlocked.Exchange(m_UiFailure, Nothing)
         If Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
     End Sub
 
     Private Sub RunProgram()
         AddHandler Windows.Forms.Application.Idle, AddressOf WatchStart
+        ' An error inside a dialog fails the test instead of opening the error dialog.
+        AddHandler Windows.Forms.Application.ThreadException, Sub(sender, e) m_UiFailure = e.Exception
         MyProject.Application.Run(New String() {"bypass"})
     End Sub
 
@@ -60,10 +64,11 @@ Friend Module RunningProgram
     ''' </summary>
     Friend Sub OnNextModal(ByVal Answer As Action(Of Form))
         Dim Poll As New Windows.Forms.Timer With {.Interval = 50}
+        Dim Before As New List(Of Form)(ModalForms())
 
         AddHandler Poll.Tick, Sub()
-                                  For Each Open As Form In Windows.Forms.Application.OpenForms
-                                      If Open.Modal AndAlso Open.Visible Then
+                                  For Each Open As Form In ModalForms()
+                                      If Not Before.Contains(Open) Then
                                           Poll.Dispose()
                                           Answer(Open)
                                           Exit For
@@ -73,11 +78,15 @@ Friend Module RunningProgram
         Poll.Start()
     End Sub
 
+    Private Function ModalForms() As IEnumerable(Of Form)
+        Return Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(Open) Open.Modal AndAlso Open.Visible).ToList()
+    End Function
+
     ''' <summary>
     ''' Answers the next message box with Yes.
     ''' </summary>
-    Friend Sub AnswerYes()
-        OnNextModal(Sub(Box) Box.DialogResult = DialogResult.Yes)
+    Friend Sub Answer(ByVal Result As DialogResult)
+        OnNextModal(Sub(Box) Box.DialogResult = Result)
     End Sub
 
     Friend ReadOnly Property Scoreboard As frmScoreboard

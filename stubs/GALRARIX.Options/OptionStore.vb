@@ -15,7 +15,6 @@ Namespace GALRARIX.Options
         End Function
 
         Private Sub Add(ByVal Kind As OptionKind, ByVal Name As String, ByVal DefaultValue As Object, ByVal Description As String)
-            If (Name Is Nothing OrElse Name = "") Then Throw New ArgumentException("An option needs a name.", "Name")
             ' Adding a name again replaces the earlier option.
             m_Options(OptionKey(Kind, Name)) = New StoredOption(Kind, Name, DefaultValue, Description)
         End Sub
@@ -139,7 +138,6 @@ Namespace GALRARIX.Options
         ''' keys replace what this store held. The copy shares nothing with Other.
         ''' </summary>
         Public Sub Copy(ByVal Other As OptionStore)
-            If (Other Is Nothing) Then Throw New ArgumentNullException("Other")
             If (Other Is Me) Then Exit Sub
 
             m_Options.Clear()

@@ -9,12 +9,10 @@ Namespace GALRARIX.Options
         Private ReadOnly m_Selects As New Dictionary(Of PictureSelect, String)
 
         Public Sub New(ByVal Store As OptionStore)
-            If (Store Is Nothing) Then Throw New ArgumentNullException("Store")
             m_Store = Store
         End Sub
 
         Public Sub AddPictureSelect(ByVal TheSelect As PictureSelect, ByVal Name As String)
-            If (TheSelect Is Nothing) Then Throw New ArgumentNullException("TheSelect")
             If (Not m_Selects.ContainsKey(TheSelect)) Then AddHandler TheSelect.PictureChanged, AddressOf Select_PictureChanged
             m_Selects(TheSelect) = Name
         End Sub

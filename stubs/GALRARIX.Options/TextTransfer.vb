@@ -9,12 +9,10 @@ Namespace GALRARIX.Options
         Private ReadOnly m_Selects As New Dictionary(Of TextSelect, String)
 
         Public Sub New(ByVal Store As OptionStore)
-            If (Store Is Nothing) Then Throw New ArgumentNullException("Store")
             m_Store = Store
         End Sub
 
         Public Sub AddTextSelect(ByVal TheSelect As TextSelect, ByVal Name As String)
-            If (TheSelect Is Nothing) Then Throw New ArgumentNullException("TheSelect")
             If (Not m_Selects.ContainsKey(TheSelect)) Then AddHandler TheSelect.TextChanged, AddressOf Select_TextChanged
             m_Selects(TheSelect) = Name
         End Sub

@@ -16,22 +16,19 @@ Namespace MD.Common
         Private Const cMinSize As Single = 1.0!
 
         Private m_oControls As Control()
-        Private m_bFlag As Boolean
 
         ''' <summary>
-        ''' Flag is kept as given and has no effect. Fits the fonts at once.
+        ''' Flag has no effect. Fits the fonts at once.
         ''' </summary>
         Public Sub New(ByVal Flag As Boolean, ByVal ParamArray Controls() As Control)
-            m_bFlag = Flag
             m_oControls = Controls
             RefreshFont()
         End Sub
 
         ''' <summary>
-        ''' Flag is kept as given and has no effect. Fits the fonts at once.
+        ''' Flag has no effect. Fits the fonts at once.
         ''' </summary>
         Public Sub New(ByVal Controls() As Control, ByVal Flag As Boolean)
-            m_bFlag = Flag
             m_oControls = Controls
             RefreshFont()
         End Sub

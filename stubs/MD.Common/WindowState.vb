@@ -34,43 +34,13 @@ Namespace MD.Common
             Dim oKey As RegistryKey = Registry.CurrentUser.OpenSubKey(m_sKeyPath)
             If oKey Is Nothing Then Return False
 
-            Dim oBounds As Rectangle
-            Dim oState As FormWindowState
-            Try
-                Dim oStateValue As Object = oKey.GetValue("State")
-                Dim oLeft As Object = oKey.GetValue("Left")
-                Dim oTop As Object = oKey.GetValue("Top")
-                Dim oWidth As Object = oKey.GetValue("Width")
-                Dim oHeight As Object = oKey.GetValue("Height")
-                If oStateValue Is Nothing OrElse oLeft Is Nothing OrElse oTop Is Nothing _
-                        OrElse oWidth Is Nothing OrElse oHeight Is Nothing Then
-                    Return False
-                End If
-                oBounds = New Rectangle(CInt(oLeft), CInt(oTop), CInt(oWidth), CInt(oHeight))
-                If CInt(oStateValue) = FormWindowState.Maximized Then
-                    oState = FormWindowState.Maximized
-                Else
-                    oState = FormWindowState.Normal
-                End If
-            Finally
-                oKey.Close()
-            End Try
-
-            If oBounds.Width <= 0 OrElse oBounds.Height <= 0 Then Return False
-
-            ' A window saved on a screen that is no longer there is moved to the primary screen.
-            If Not IsOnAnyScreen(oBounds) Then
-                oBounds.Location = Screen.PrimaryScreen.WorkingArea.Location
-            End If
-
-            m_oForm.StartPosition = FormStartPosition.Manual
-            If m_oForm.WindowState <> FormWindowState.Normal Then
+            Using oKey
+                m_oForm.StartPosition = FormStartPosition.Manual
                 m_oForm.WindowState = FormWindowState.Normal
-            End If
-            m_oForm.Bounds = oBounds
-            If oState = FormWindowState.Maximized Then
-                m_oForm.WindowState = FormWindowState.Maximized
-            End If
+                m_oForm.Bounds = New Rectangle(CInt(oKey.GetValue("Left")), CInt(oKey.GetValue("Top")), _
+                                               CInt(oKey.GetValue("Width")), CInt(oKey.GetValue("Height")))
+                m_oForm.WindowState = CType(oKey.GetValue("State"), FormWindowState)
+            End Using
             Return True
         End Function
 
@@ -94,16 +64,13 @@ Namespace MD.Common
             End If
             If oState <> FormWindowState.Maximized Then oState = FormWindowState.Normal
 
-            Dim oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(m_sKeyPath)
-            Try
+            Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(m_sKeyPath)
                 oKey.SetValue("Left", oBounds.Left, RegistryValueKind.DWord)
                 oKey.SetValue("Top", oBounds.Top, RegistryValueKind.DWord)
                 oKey.SetValue("Width", oBounds.Width, RegistryValueKind.DWord)
                 oKey.SetValue("Height", oBounds.Height, RegistryValueKind.DWord)
                 oKey.SetValue("State", CInt(oState), RegistryValueKind.DWord)
-            Finally
-                oKey.Close()
-            End Try
+            End Using
         End Sub
 
         ''' <summary>
@@ -134,13 +101,6 @@ Namespace MD.Common
                 m_oForm.WindowState = m_oSavedState
             End If
         End Sub
-
-        Private Function IsOnAnyScreen(ByVal Bounds As Rectangle) As Boolean
-            For Each oScreen As Screen In Screen.AllScreens
-                If oScreen.WorkingArea.IntersectsWith(Bounds) Then Return True
-            Next
-            Return False
-        End Function
 
     End Class
 

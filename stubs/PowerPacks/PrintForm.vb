@@ -56,14 +56,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
                     e.HasMorePages = False
                 End Sub
 
-            If PrintAction = PrintAction.PrintToPreview Then
-                Using Preview As New PrintPreviewDialog
-                    Preview.Document = Document
-                    Preview.ShowDialog(TheForm)
-                End Using
-            Else
-                Document.Print()
-            End If
+            Document.Print()
             Document.Dispose()
             Page.Dispose()
         End Sub

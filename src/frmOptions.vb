@@ -323,6 +323,7 @@ Class frmOptions
             TheRow.Cells("colLocationDays").Value = TheLocation.Days
             TheRow.Cells("colLocationNearMisses").Value = TheLocation.NearMisses
         Next
+        dgvLocations.CancelEdit()
         LocationsUpdateForCurrentSelection()
     End Sub
 

@@ -29,6 +29,33 @@ Public Class WindowRuleTests
     End Sub
 
     <Fact>
+    Public Sub OpeningAFileWhileACellIsEditedKeepsEveryName()
+        OnUi(Sub()
+                 Dim Names() As String = {"South Pier", "North Yard", "East Dock"}
+                 Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".locations")
+                 ShowLocations(Names)
+                 SaveLocationsToFile(Path, SBLocations, True)
+                 ShowLocations("Old")
+                 InOptions(Sub(Options)
+                               Options.tcOptions.SelectedTab = Options.tpLocations
+                               Options.dgvLocations.CurrentCell = Options.dgvLocations.Rows(0).Cells(0)
+                               Options.dgvLocations.BeginEdit(True)
+                               ' The file is chosen as a user does: its path typed as the file name, then Open.
+                               OnNextModal(Sub(Dialog)
+                                               Dialog.Controls.OfType(Of ComboBox)().First(Function(Box) Box.DropDownStyle = ComboBoxStyle.DropDown).Text = Path
+                                               CType(Dialog.AcceptButton, Button).PerformClick()
+                                           End Sub)
+                               Options.btnLocationsOpen.PerformClick()
+                               ' Moving to OK ends the grid's edit, as a click on OK does.
+                               Options.ActiveControl = Options.btnOk
+                               Options.btnOk.PerformClick()
+                           End Sub)
+                 Assert.Equal(Names, SBLocations.Cast(Of Location)().Select(Function(Site) Site.Name).ToArray())
+                 Assert.Equal(Names, LoadLocationsFromFile(Path).Cast(Of Location)().Select(Function(Site) Site.Name).ToArray())
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CancelDiscardsTheDialogsChanges()
         OnUi(Sub()
                  ShowLocations("North Yard")

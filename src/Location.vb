@@ -92,8 +92,11 @@ Friend Class Location
         m_sDays = ""
         m_sNearMisses = ""
 
-        ' With a subtree reader, as LocationList passes, this loop ends at the Location end tag.
-        Do While Reader.Read
+        ' With a subtree reader, as LocationList passes, this loop ends after the Location end tag.
+        ' Reading a value or skipping an element already moves on to the next node, so only other
+        ' nodes are stepped over with Read.
+        Reader.Read()
+        Do While Not Reader.EOF
             If Reader.IsStartElement = True Then
                 Select Case Reader.Name
                     Case XML_ELEMENT_NAME
@@ -109,6 +112,8 @@ Friend Class Location
                         ' them.
                         Reader.Skip()
                 End Select
+            Else
+                Reader.Read()
             End If
         Loop
 

@@ -129,7 +129,10 @@ Friend Class LocationList
             ' Input that does not begin with a Locations element adds nothing but still returns
             ' True.
             If Reader.IsStartElement(XML_ELEMENT_LOCATIONS) = True Then
-                Do While Reader.Read
+                ' ReadEndElement already moves on to the next node, so only other nodes are
+                ' stepped over with Read.
+                Reader.Read()
+                Do While Not Reader.EOF
                     If Reader.IsStartElement(XML_ELEMENT_LOCATION) = True Then
                         ' The subtree reader limits Location.FromXML to one Location element.
                         ' After it closes, the main reader sits on that element's end tag, which
@@ -140,6 +143,8 @@ Friend Class LocationList
                         SubtreeReader.Close()
                         Me.Add(TheLocation)
                         Reader.ReadEndElement()
+                    Else
+                        Reader.Read()
                     End If
                 Loop
             End If

@@ -334,9 +334,12 @@ Friend Class frmController
 
     Private Sub LocationRowControlsRemove(ByVal RowIndex As Long)
         Dim Col As Long
+        Dim TheControl As Control
         For Col = 0 To 3
-            ' Remove all columns
-            tlpSites.Controls.Remove(tlpSites.GetControlFromPosition(Col, RowIndex))
+            ' Remove all columns, and dispose of them, since they are not used again
+            TheControl = tlpSites.GetControlFromPosition(Col, RowIndex)
+            tlpSites.Controls.Remove(TheControl)
+            TheControl.Dispose()
         Next
     End Sub
 

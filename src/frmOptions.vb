@@ -298,11 +298,14 @@ Class frmOptions
 
     Private Function LocationsImageForPictureColumn(ByRef PictureLocation As String) As Bitmap
         ' In VB a Nothing string compares equal to "", so a missing path also gives no image. New
-        ' Bitmap throws if the file cannot be read as an image.
+        ' Bitmap throws if the file cannot be read as an image. A copy is returned, so that the file
+        ' is released as soon as it has been read.
         If (PictureLocation = "") Then
             Return (Nothing)
         Else
-            Return (New Bitmap(PictureLocation))
+            Using FileImage As New Bitmap(PictureLocation)
+                Return (New Bitmap(FileImage))
+            End Using
         End If
     End Function
 
@@ -415,8 +418,11 @@ Class frmOptions
     End Sub
 
     Private Sub LocationsImageSetForRow(ByVal TheRow As DataGridViewRow, ByVal NewPicture As String)
+        Dim OldImage As Image = TryCast(TheRow.Cells("colLocationPicture").Value, Image)
         TheRow.Cells("colLocationPictureLocation").Value = NewPicture
         TheRow.Cells("colLocationPicture").Value = LocationsImageForPictureColumn(NewPicture)
+        ' The image replaced is shown nowhere else, but for the new row's, which the grid shares.
+        If OldImage IsNot Nothing AndAlso Not TheRow.IsNewRow Then OldImage.Dispose()
     End Sub
 
     Private Sub btnLocationsClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLocationsClear.Click

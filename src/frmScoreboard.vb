@@ -690,9 +690,13 @@ ErrHandler:
 
     Private Sub LocationRowControlsRemove(ByVal RowIndex As Long)
         Dim lColIndex As Long
+        Dim oControl As Control
 
         For lColIndex = 0 To 3
-            tlpSites.Controls.Remove(tlpSites.GetControlFromPosition(lColIndex, RowIndex))
+            ' The removed controls are not used again, so they are disposed of.
+            oControl = tlpSites.GetControlFromPosition(lColIndex, RowIndex)
+            tlpSites.Controls.Remove(oControl)
+            oControl.Dispose()
         Next lColIndex
     End Sub
 
@@ -918,8 +922,9 @@ ErrHandler:
             End If
 
             If lEllapsed > 0 Then
-                ' Store the date only, so later differences keep measuring from midnight.
-                m_oLastDateUpdated = dtNow.Date
+                ' Move the mark by the days added only, so a day held back before the increment
+                ' time is still added when that time passes, and it stays at midnight.
+                m_oLastDateUpdated = m_oLastDateUpdated.AddDays(lEllapsed)
                 frmController.ChangeDaysByAmount(lEllapsed)
             End If
 

@@ -176,6 +176,13 @@ Public Class WindowRuleTests
                  SetMember(Scoreboard, "m_oLastDateUpdated", Date.Today.AddDays(-1))
                  CallMember(Scoreboard, "tmrClocks_Tick", Nothing, EventArgs.Empty)
                  Assert.Equal("5", SBLocations(1).Days)
+                 ' Three days passed, before the time: two count now, and today's at the time.
+                 SetMember(Scoreboard, "m_oLastDateUpdated", Date.Today.AddDays(-3))
+                 CallMember(Scoreboard, "tmrClocks_Tick", Nothing, EventArgs.Empty)
+                 Assert.Equal("7", SBLocations(1).Days)
+                 SBOptions.Text("IncrementDaysTime") = "0"
+                 CallMember(Scoreboard, "tmrClocks_Tick", Nothing, EventArgs.Empty)
+                 Assert.Equal("8", SBLocations(1).Days)
              End Sub)
     End Sub
 

@@ -153,18 +153,18 @@ Friend Class frmController
         ' Each side picture takes a quarter of the width and the center picture takes two
         ' quarters. For example, 952 - 12 - 12 - 18 = 910, and 910 / 4 rounds to 228.
         ControlWidth = ControlWidth / 4
-        Dim ControlHeand As Long = btnOptions.Top _
+        Dim ControlHeight As Long = btnOptions.Top _
             - picPictureLeft.Margin.Top * 4 ' get above the buttons
-        ControlHeand -= tlpSites.Margin.Top * 3 + tlpSites.Margin.Bottom * 3 ' subtract the sites table margins
+        ControlHeight -= tlpSites.Margin.Top * 3 + tlpSites.Margin.Bottom * 3 ' subtract the sites table margins
         ' For example, (487 - 12 - 18) * 0.2 = 91.4, which becomes 91.
-        ControlHeand = ControlHeand * 0.2 ' so that two controls take only a fifth
+        ControlHeight = ControlHeight * 0.2 ' so that two controls take only a fifth
         ' Left picture and label
         With picPictureLeft
-            .Bounds = New Rectangle(.Margin.Left * 4, .Margin.Top * 4, ControlWidth, ControlHeand)
+            .Bounds = New Rectangle(.Margin.Left * 4, .Margin.Top * 4, ControlWidth, ControlHeight)
         End With
         ' Right picture and label
         With picPictureRight
-            .Bounds = New Rectangle(ClientSize.Width - .Margin.Right * 4 - ControlWidth, .Margin.Top * 4, ControlWidth, ControlHeand)
+            .Bounds = New Rectangle(ClientSize.Width - .Margin.Right * 4 - ControlWidth, .Margin.Top * 4, ControlWidth, ControlHeight)
         End With
         ' lblCreatedBy needs to sit on the bottom of the left picture box
         With lblCreatedBy

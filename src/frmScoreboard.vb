@@ -905,7 +905,7 @@ ErrHandler:
     ''' floor(1.25) = 1, so one day is added and the mark moves to the 12th.
     ''' </summary>
     Private Sub IncrementDays()
-        Dim lEllapsed As Long
+        Dim lElapsed As Long
         Dim dtNow As Date
         Dim dtTodayBlackOut As Date
         Dim tsDuration As System.TimeSpan
@@ -913,19 +913,19 @@ ErrHandler:
         dtNow = Date.Now()
         dtTodayBlackOut = GetIncrementDaysTimeAsDateTime(SBOptions.Text("IncrementDaysTime"))
         tsDuration = dtNow.Subtract(m_oLastDateUpdated)
-        lEllapsed = System.Math.Floor(tsDuration.TotalDays)
+        lElapsed = System.Math.Floor(tsDuration.TotalDays)
 
-        If lEllapsed > 0 Then
+        If lElapsed > 0 Then
             ' Before today's increment time, the current day does not count yet.
             If dtNow < dtTodayBlackOut Then
-                lEllapsed = lEllapsed - 1
+                lElapsed = lElapsed - 1
             End If
 
-            If lEllapsed > 0 Then
+            If lElapsed > 0 Then
                 ' Move the mark by the days added only, so a day held back before the increment
                 ' time is still added when that time passes, and it stays at midnight.
-                m_oLastDateUpdated = m_oLastDateUpdated.AddDays(lEllapsed)
-                frmController.ChangeDaysByAmount(lEllapsed)
+                m_oLastDateUpdated = m_oLastDateUpdated.AddDays(lElapsed)
+                frmController.ChangeDaysByAmount(lElapsed)
             End If
 
         End If

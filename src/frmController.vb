@@ -375,8 +375,8 @@ Friend Class frmController
         Dim Temp As Size
 
         ' Indexed by RowIndex from 1, so element 0 is unused.
-        Dim OldSizeDays(m_lLocationsInTable) As String
-        Dim OldSizeNearMisses(m_lLocationsInTable) As String
+        Dim OldDaysText(m_lLocationsInTable) As String
+        Dim OldNearMissesText(m_lLocationsInTable) As String
 
         Dim TableBoxPadding As Padding = lblCreatedBy.Margin
         Dim TB As New Padding(TableBoxPadding.Left, TableBoxPadding.Top, TableBoxPadding.Right, TableBoxPadding.Bottom)
@@ -420,9 +420,9 @@ Friend Class frmController
                     .Dock = DockStyle.None
                     .Anchor = AnchorStyles.None
                     .Size = Temp
-                    OldSizeDays(RowIndex) = .Text
+                    OldDaysText(RowIndex) = .Text
                     ' Matches MaxLength 5, so the font chosen fits the widest allowed value. The
-                    ' real text is kept in OldSizeDays and restored afterwards.
+                    ' real text is kept in OldDaysText and restored afterwards.
                     .Text = "99999" ' Max length
                 End With
 
@@ -438,7 +438,7 @@ Friend Class frmController
                     .Dock = DockStyle.None
                     .Anchor = AnchorStyles.None
                     .Size = Temp
-                    OldSizeNearMisses(RowIndex) = .Text
+                    OldNearMissesText(RowIndex) = .Text
                     ' Matches MaxLength 4 on the near-miss box.
                     .Text = "9999" ' Max length
                 End With
@@ -466,19 +466,19 @@ Friend Class frmController
 
                 ' set the days/near misses textboxes back to their "value"
                 ' the above test determined how many characters the boxes should have so you don't want
-                ' to base the min charactes on the change in the oldsize because
+                ' to base the min charactes on the change in the old text because
                 ' the user's info might be longer than the 5 spaces
                 With .DaysTextBox
                     .Multiline = False 'Don't shrink the single line textbox because the large height will throw off the look of the middle picture box
                     ' Gives room for 5 digits. For example, a height of 20 gives a width of 50,
                     ' and the near-miss box gets 40 for 4 digits.
                     .Width = .Height * 2.5
-                    .Text = OldSizeDays(RowIndex)
+                    .Text = OldDaysText(RowIndex)
                 End With
                 With .NearMissesTextBox
                     .Multiline = False
                     .Width = .Height * 2
-                    .Text = OldSizeNearMisses(RowIndex)
+                    .Text = OldNearMissesText(RowIndex)
                 End With
 
                 'pictures

@@ -28,8 +28,8 @@ Class frmOptions
         Get
             Return (m_lDefaultTab)
         End Get
-        Set(ByVal Datum As OptionsActiveTab)
-            m_lDefaultTab = Datum
+        Set(ByVal Value As OptionsActiveTab)
+            m_lDefaultTab = Value
         End Set
     End Property
 

@@ -739,15 +739,15 @@ ErrHandler:
     ''' Each label is docked Fill to measure its cell and then undocked at that size. The Days and
     ''' NearMisses texts are swapped for 999999 and 99999 while the fonts are fitted, so the font is
     ''' sized for six-digit and five-digit values rather than the current numbers. The real texts
-    ''' are put back afterwards. Index 0 of arToInclude and arToInclude2 is unused. With no rows,
+    ''' are put back afterwards. Index 0 of arDaysText and arNearMissesText is unused. With no rows,
     ''' arControls is an empty array.
     ''' </summary>
     Private Sub UpdateLocationListSizeAndPosition()
         'Size and position the word Lbl and the other labels only 
         Dim arControls((m_lLocationsInTable * 3) - 1) As Control
         Dim lArIndex As Integer = -1
-        Dim arToInclude((m_lLocationsInTable)) As String
-        Dim arToInclude2((m_lLocationsInTable)) As String
+        Dim arDaysText((m_lLocationsInTable)) As String
+        Dim arNearMissesText((m_lLocationsInTable)) As String
         Dim lIndex As Long
         Dim tlpRow As LocationRow
         Dim padMargin As Padding
@@ -785,7 +785,7 @@ ErrHandler:
                 .Dock = DockStyle.None
                 .Anchor = AnchorStyles.None
                 .Size = oSize
-                arToInclude(lIndex) = .Text
+                arDaysText(lIndex) = .Text
                 .Text = CStr(999999)
             End With
             
@@ -802,7 +802,7 @@ ErrHandler:
                 .Dock = DockStyle.None
                 .Anchor = AnchorStyles.None
                 .Size = oSize
-                arToInclude2(lIndex) = .Text
+                arNearMissesText(lIndex) = .Text
                 .Text = CStr(99999)
             End With
 
@@ -831,7 +831,7 @@ ErrHandler:
                 Dim Size As Drawing.Size = .Size
                 .AutoSize = False
                 .Size = Size
-                .Text = arToInclude(lIndex)
+                .Text = arDaysText(lIndex)
             End With
 
             With tlpRow.NearMissesLabel
@@ -839,7 +839,7 @@ ErrHandler:
                 Dim Size As Drawing.Size = .Size
                 .AutoSize = False
                 .Size = Size
-                .Text = arToInclude2(lIndex)
+                .Text = arNearMissesText(lIndex)
             End With
 
             With tlpRow.PictureBox

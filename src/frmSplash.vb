@@ -80,7 +80,7 @@ Friend NotInheritable Class frmSplash
 
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkConfigureMultipleScreens.LinkClicked
+    Private Sub lnkConfigureMultipleScreens_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkConfigureMultipleScreens.LinkClicked
         ' Opens the set-up guide in the default browser through the shell.
         System.Diagnostics.Process.Start("http://www.vendor.example/screensetup")
     End Sub

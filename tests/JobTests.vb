@@ -33,7 +33,7 @@ Public Class JobTests
                  Assert.Equal(MyProject.Application.Info.Copyright, Splash.Copyright.Text)
                  Splash.chkShowHelp.Checked = False
                  CallMember(Splash, "btnOk_Click", Nothing, EventArgs.Empty)
-                 CallMember(Splash, "LinkLabel1_LinkClicked", Nothing, Nothing)
+                 CallMember(Splash, "lnkConfigureMultipleScreens_LinkClicked", Nothing, Nothing)
              End Sub)
         Saved.TextAdd("ShowHelpAfterSplash", "1", "")
         Saved.LoadFromRegistry(App)

@@ -45,9 +45,7 @@ Friend Class frmController
     End Sub
 
     Private Function ActiveControlIsInputField() As Boolean
-        Dim ControlType As Object
-        ControlType = Me.ActiveControl
-        Return (TypeOf ControlType Is TextBox) OrElse (TypeOf ControlType Is GALRARIX.Options.TimeSelect)
+        Return (TypeOf Me.ActiveControl Is TextBox) OrElse (TypeOf Me.ActiveControl Is GALRARIX.Options.TimeSelect)
     End Function
 
     Private Sub frmController_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
@@ -378,9 +376,6 @@ Friend Class frmController
         Dim OldDaysText(m_lLocationsInTable) As String
         Dim OldNearMissesText(m_lLocationsInTable) As String
 
-        Dim TableBoxPadding As Padding = lblCreatedBy.Margin
-        Dim TB As New Padding(TableBoxPadding.Left, TableBoxPadding.Top, TableBoxPadding.Right, TableBoxPadding.Bottom)
-
         ' Counted up and down rather than set to True, so nested callers are respected. While it
         ' is above zero, the placeholder texts set below are not written into the locations or
         ' relayed to the scoreboard.
@@ -397,7 +392,7 @@ Friend Class frmController
                 LabelArray(LabelArrayCount) = .NameLabel
                 With .NameLabel
                     .Margin = lblCreatedBy.Margin ' borders!
-                    .Padding = TB
+                    .Padding = lblCreatedBy.Margin
                     .Dock = DockStyle.Fill
                     Temp = .Size
                     .Dock = DockStyle.None

@@ -247,8 +247,8 @@ Friend Class frmScoreboard
 
         SBOptions.SoundAdd("Buzzer", My.Application.Info.DirectoryPath + "\BuzzerLoop.wav", "")
 
-        SBOptions.TextAdd("ShowHelpAfterSplash", CStr(1), "")
-        SBOptions.TextAdd("SaveWindowState", CStr(1), "")
+        SBOptions.TextAdd("ShowHelpAfterSplash", "1", "")
+        SBOptions.TextAdd("SaveWindowState", "1", "")
 
         SBOptions.TextAdd("LocationsFile", _
                 Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + _
@@ -256,7 +256,7 @@ Friend Class frmScoreboard
                 "\" + My.Application.Info.ProductName + _
                 "\Default.locations", "")
 
-        SBOptions.TextAdd("IncrementDaysTime", CStr(0), "")
+        SBOptions.TextAdd("IncrementDaysTime", "0", "")
 
         SBOptions.LoadFromRegistry("Safety Scoreboard for Multiple Locations")
 
@@ -750,9 +750,6 @@ ErrHandler:
         Dim arNearMissesText((m_lLocationsInTable)) As String
         Dim lIndex As Long
         Dim tlpRow As LocationRow
-        Dim padMargin As Padding
-        padMargin = lblCreatedBy.Margin
-        Dim padNewMargin As New Padding(padMargin.Left, padMargin.Top, padMargin.Right, padMargin.Bottom)
 
         For lIndex = 1 To m_lLocationsInTable
             tlpRow = GetLocationRowInfo(lIndex)
@@ -764,7 +761,7 @@ ErrHandler:
             With tlpRow.NameLabel
                 'Look how wide the location name can get
                 .Margin = lblCreatedBy.Margin
-                .Padding = padNewMargin
+                .Padding = lblCreatedBy.Margin
                 .Dock = DockStyle.Fill
                 Dim oSize As Drawing.Size = .Size
                 .Dock = DockStyle.None
@@ -779,14 +776,14 @@ ErrHandler:
             With tlpRow.DaysLabel
                 'Look how wide the days entry which is also used as a label can get
                 .Margin = lblCreatedBy.Margin
-                .Padding = padNewMargin
+                .Padding = lblCreatedBy.Margin
                 .Dock = DockStyle.Fill
                 Dim oSize As Drawing.Size = .Size
                 .Dock = DockStyle.None
                 .Anchor = AnchorStyles.None
                 .Size = oSize
                 arDaysText(lIndex) = .Text
-                .Text = CStr(999999)
+                .Text = "999999"
             End With
             
             'Align Center 
@@ -796,14 +793,14 @@ ErrHandler:
             With tlpRow.NearMissesLabel
                 'Look how wide the close calls entry which is also used as a label can get
                 .Margin = lblCreatedBy.Margin
-                .Padding = padNewMargin
+                .Padding = lblCreatedBy.Margin
                 .Dock = DockStyle.Fill
                 Dim oSize As Drawing.Size = .Size
                 .Dock = DockStyle.None
                 .Anchor = AnchorStyles.None
                 .Size = oSize
                 arNearMissesText(lIndex) = .Text
-                .Text = CStr(99999)
+                .Text = "99999"
             End With
 
         Next lIndex

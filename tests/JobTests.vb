@@ -2,7 +2,7 @@ Imports Safety_Scoreboard_For_Multiple_Locations
 Imports Safety_Scoreboard_For_Multiple_Locations.My
 
 ''' <summary>
-''' One test for each job of the program (../shared/JOBS.md), run on the started program.
+''' One test for each job of the program, run on the started program.
 ''' </summary>
 Public Class JobTests
 
